@@ -57,7 +57,7 @@ Public Class Form1
             Catch ex As Exception
                 RichTextBox1.AppendText("Unable to get OpenGL information - error is " & ex.Message)
             End Try
-            RichTextBox1.AppendText(vbCr & vbCr & "Please note that this check does not check for multiple thread support. If you get an error in the log regarding multiple threads, pease untick the option in Settings.")
+            RichTextBox1.AppendText(vbCr & vbCr & "Please note that this check does not check for multiple thread support. If you get an error in the log regarding multiple threads, please untick the option in Settings.")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
