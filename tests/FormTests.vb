@@ -21,9 +21,25 @@ Public Class FormTests
         Return form.Controls("RichTextBox1").Text
     End Function
 
-    Private Shared Sub Click(form As Form, name As String)
+    ''' <summary>
+    ''' Clicks the button and returns the texts of the modal forms that the click opens, each
+    ''' closed by a timer started before the click.
+    ''' </summary>
+    Private Shared Function Click(form As Form, name As String) As String
+        Dim seen As String = ""
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick,
+            Sub()
+                For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToArray()
+                    seen &= dialog.Text & vbLf & String.Join(vbLf, dialog.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & vbLf
+                    dialog.Close()
+                Next
+            End Sub
+        timer.Start()
         CType(form.Controls(name), Button).PerformClick()
-    End Sub
+        timer.Dispose()
+        Return seen
+    End Function
 
     <Fact>
     Public Sub ReportNamesEachCardWithItsMemoryAndVerdict()
@@ -41,6 +57,60 @@ Public Class FormTests
             Assert.Contains("does not meet the DirectX version requirement", blocks(2))
             Assert.Matches("Detected OpenGL version for default graphics card: \d", blocks(2))
             Assert.EndsWith("please untick the option in Settings.", blocks(2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReportWithNoCardsHasNoCardBlock()
+        Using form = OpenReport()
+            Dim text = Report(form)
+            Assert.StartsWith("Graphics Card DirectX Information", text)
+            Assert.DoesNotContain("Graphics Card:", text)
+            Assert.Contains("Detected OpenGL version for default graphics card: ", text)
+            Assert.EndsWith("please untick the option in Settings.", text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SplashScreenShowsTitleVersionAndCopyright()
+        Using splash As New SplashScreen1()
+            splash.Show()
+            Dim label = Function(name As String) splash.Controls.Find(name, True)(0).Text
+            Assert.Equal("Graphics Checker", label("ApplicationTitle"))
+            Assert.Equal("Version 1.01", label("Version"))
+            Dim copyright = GetType(Form1).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyCopyrightAttribute), False)
+            Assert.Equal(CType(copyright(0), Reflection.AssemblyCopyrightAttribute).Copyright, label("Copyright"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyPutsTheReportOnTheClipboard()
+        Using form = OpenReport()
+            Clipboard.SetText("before")
+            Click(form, "Button1")
+            Assert.Equal(Report(form), Clipboard.GetText())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheReportToReportRtf()
+        Dim file = Path.Combine(Application.StartupPath, "report.rtf")
+        IO.File.Delete(file)
+        Using form = OpenReport(), saved As New RichTextBox()
+            Click(form, "Button2")
+            saved.LoadFile(file)
+            ' Mono's RichTextBox breaks no line on a lone vbCr, so the file holds the text without
+            ' them, and reading it back ends the last paragraph with a line feed.
+            Assert.Equal(Report(form).Replace(vbCr, ""), saved.Text.TrimEnd(ControlChars.Lf))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutOpensAboutBoxWithTitleAndVersion()
+        Using form = OpenReport()
+            Dim about = Click(form, "Button3")
+            Assert.Contains("Graphics Checker", about)
+            Assert.Contains("Version 1.1", about)
         End Using
     End Sub
 
