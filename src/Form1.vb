@@ -49,11 +49,13 @@ Public Class Form1
                 ' An OpenGL context must exist and be current before GL.GetString can return a
                 ' version. This inner Try lets an OpenGL failure still leave the DirectX lines and
                 ' the closing note in the report.
-                Dim OTK As New GLControl()
-                OTK.Context.LoadAll()
-                Dim context As New GraphicsContext(GraphicsMode.Default, OTK.WindowInfo)
-                context.MakeCurrent(OTK.WindowInfo)
-                RichTextBox1.AppendText("Detected OpenGL version for default graphics card: " & OpenTK.Graphics.OpenGL.GL.GetString(StringName.Version) & vbCr & vbCr)
+                Using OTK As New GLControl()
+                    OTK.Context.LoadAll()
+                    Using context As New GraphicsContext(GraphicsMode.Default, OTK.WindowInfo)
+                        context.MakeCurrent(OTK.WindowInfo)
+                        RichTextBox1.AppendText("Detected OpenGL version for default graphics card: " & OpenTK.Graphics.OpenGL.GL.GetString(StringName.Version) & vbCr & vbCr)
+                    End Using
+                End Using
             Catch ex As Exception
                 RichTextBox1.AppendText("Unable to get OpenGL information - error is " & ex.Message)
             End Try

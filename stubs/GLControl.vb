@@ -36,6 +36,11 @@ Namespace OpenTK
             End Get
         End Property
 
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso contextValue IsNot Nothing Then contextValue.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+
     End Class
 
 End Namespace
