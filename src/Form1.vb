@@ -35,7 +35,7 @@ Public Class Form1
                 RichTextBox1.ReadOnly = True
                 ' The verdict depends only on feature level 11_0. Cards that pass only 10.1 or
                 ' lower get the negative message.
-                If (adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_11_0) = True) Then
+                If adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_11_0) Then
                     RichTextBox1.AppendText("The above graphics card meets the DirectX version requirement for T:ANE and should run in DirectX mode using this card.")
                 Else
                     RichTextBox1.AppendText("The above graphics card does not meet the DirectX version requirement for T:ANE - T:ANE will not run in DirectX mode using this card")
