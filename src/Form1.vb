@@ -25,17 +25,17 @@ Public Class Form1
                 RichTextBox1.AppendText("Graphics Card Current Pixel Format: " & adapter.DefaultFormat.ToString() & vbCr)
                 RichTextBox1.AppendText("Feature Level Support:" & vbCr & vbCr)
                 
-                RichTextBox1.AppendText("Graphics Card supports DirectX 11 :" & adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_11_0).ToString & vbCr)
-                RichTextBox1.AppendText("Graphics Card supports DirectX 10.1: " & adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_10_1).ToString & vbCr)
-                RichTextBox1.AppendText("Graphics Card supports DirectX 10: " & adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_10_0).ToString & vbCr)
-                RichTextBox1.AppendText("Graphics Card supports DirectX 9.0C: " & adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_9_3).ToString & vbCr)
+                RichTextBox1.AppendText("Graphics Card supports DirectX 11 :" & adapter.IsProfileSupported(FeatureLevel.Level_11_0).ToString & vbCr)
+                RichTextBox1.AppendText("Graphics Card supports DirectX 10.1: " & adapter.IsProfileSupported(FeatureLevel.Level_10_1).ToString & vbCr)
+                RichTextBox1.AppendText("Graphics Card supports DirectX 10: " & adapter.IsProfileSupported(FeatureLevel.Level_10_0).ToString & vbCr)
+                RichTextBox1.AppendText("Graphics Card supports DirectX 9.0C: " & adapter.IsProfileSupported(FeatureLevel.Level_9_3).ToString & vbCr)
 
                 RichTextBox1.AppendText("Default Graphics card:" & adapter.IsDefaultAdapter.ToString)
                 RichTextBox1.AppendText(vbCr)
                 RichTextBox1.ReadOnly = True
                 ' The verdict depends only on feature level 11_0. Cards that pass only 10.1 or
                 ' lower get the negative message.
-                If adapter.IsProfileSupported(SharpDX.Direct3D.FeatureLevel.Level_11_0) Then
+                If adapter.IsProfileSupported(FeatureLevel.Level_11_0) Then
                     RichTextBox1.AppendText("The above graphics card meets the DirectX version requirement for T:ANE and should run in DirectX mode using this card.")
                 Else
                     RichTextBox1.AppendText("The above graphics card does not meet the DirectX version requirement for T:ANE - T:ANE will not run in DirectX mode using this card")
@@ -53,7 +53,7 @@ Public Class Form1
                     OTK.Context.LoadAll()
                     Using context As New GraphicsContext(GraphicsMode.Default, OTK.WindowInfo)
                         context.MakeCurrent(OTK.WindowInfo)
-                        RichTextBox1.AppendText("Detected OpenGL version for default graphics card: " & OpenTK.Graphics.OpenGL.GL.GetString(StringName.Version) & vbCr & vbCr)
+                        RichTextBox1.AppendText("Detected OpenGL version for default graphics card: " & GL.GetString(StringName.Version) & vbCr & vbCr)
                     End Using
                 End Using
             Catch ex As Exception
